@@ -6,10 +6,11 @@ Public Class Config
     Dim ConfArray(9) As String
 
     Sub Load_Conf(ByRef instance As Config)
+        Dim stream As Stream = Nothing
 
         Try
             ' The path resolves against the current working directory.
-            Dim stream As Stream = File.Open(".\conf\送信テスト設定ファイル.txt", FileMode.Open) '設定ファイルオープン
+            stream = File.Open(".\conf\送信テスト設定ファイル.txt", FileMode.Open) '設定ファイルオープン
             Dim sr As New StreamReader(stream)
             Dim count As Int16
             Dim inStr As String
@@ -29,15 +30,14 @@ Public Class Config
                 count += 1
             Loop
 
-            ' 後処理
-            sr.Close()
-            stream.Close()
-
         Catch ex As System.Exception
             MessageBox.Show(ex.ToString, "初期設定ファイルの読み込みエラー", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, _
                 MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly _
             )
+        Finally
+            ' 後処理: a short file throws above, and an open handle would make Write_Conf fail.
+            If stream IsNot Nothing Then stream.Close()
         End Try
 
     End Sub
