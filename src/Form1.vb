@@ -72,21 +72,26 @@ Public Class Form1
 
         'ソケットの設定
         Dim mSocket As New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
-        ' The host name is resolved on every send. An unresolvable name throws before any socket
-        ' data goes out.
-        Dim RemoteEP As IPEndPoint = GetRemoteEndpoint(TextBox1.Text)
+        Try
+            ' The host name is resolved on every send. An unresolvable name throws before any
+            ' socket data goes out, and the error box below shows it.
+            Dim RemoteEP As IPEndPoint = GetRemoteEndpoint(TextBox1.Text)
 
-        '送信データの設定
-        Dim Msgstr As Byte() = Encoding.ASCII.GetBytes(msg & ControlChars.Lf)
+            '送信データの設定
+            Dim Msgstr As Byte() = Encoding.ASCII.GetBytes(msg & ControlChars.Lf)
 
-        '接続・送信
-        mSocket.Connect(RemoteEP)
-        ' The message is encoded as ASCII plus a trailing LF, so non-ASCII characters are sent as
-        ' '?'.
-        mSocket.Send(Msgstr, 0, Msgstr.Length, SocketFlags.None)
-        ' Each send uses its own socket, which is shut down and closed here.
-        mSocket.Shutdown(SocketShutdown.Both)
-        mSocket.Close()
+            '接続・送信
+            mSocket.Connect(RemoteEP)
+            ' The message is encoded as ASCII plus a trailing LF, so non-ASCII characters are sent
+            ' as '?'.
+            mSocket.Send(Msgstr, 0, Msgstr.Length, SocketFlags.None)
+            mSocket.Shutdown(SocketShutdown.Both)
+        Catch ex As System.Exception
+            MessageBox.Show(ex.Message, "送信エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ' Each send uses its own socket, which is closed here even when the send fails.
+            mSocket.Close()
+        End Try
 
     End Sub
 
@@ -153,7 +158,8 @@ Public Class Form1
         TextBox(7) = TextBox8
         TextBox(8) = TextBox9
 
-        TextBox(0).Text = Config1.RemoteIP().ToString
+        ' A missing settings file leaves the address Nothing, which shows as an empty box.
+        TextBox(0).Text = Config1.RemoteIP()
 
         For i = 1 To 8
             TextBox(i).Text = Config1.MsgData(i)
@@ -182,8 +188,9 @@ Public Class Form1
         TextBox(7) = TextBox8.Text
         TextBox(8) = TextBox9.Text
 
-        ' The path is relative to the current directory, so the conf folder must exist there.
-        ' FileMode.Create overwrites any previous file.
+        ' The path is relative to the current directory; the conf folder is made there on first
+        ' start. FileMode.Create overwrites any previous file.
+        Directory.CreateDirectory(".\conf")
         output = File.Open(".\conf\送信テスト設定ファイル.txt", FileMode.Create)
         str = New StreamWriter(output)
 

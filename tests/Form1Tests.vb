@@ -14,7 +14,7 @@ Public Class Form1Tests
     Private Shared Function Start(ByVal text As String) As Form1
         Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(Path.Combine(dir, "conf"))
-        File.WriteAllText(Path.Combine(dir, "conf", "送信テスト設定ファイル.txt"), text)
+        If text Is Nothing Then Directory.Delete(Path.Combine(dir, "conf")) Else File.WriteAllText(Path.Combine(dir, "conf", "送信テスト設定ファイル.txt"), text)
         Directory.SetCurrentDirectory(dir)
         Dim form As New Form1
         form.Show()
@@ -32,6 +32,21 @@ Public Class Form1Tests
             Dim from As IPEndPoint = Nothing
             Return Encoding.ASCII.GetString(listener.Receive(from))
         End Using
+    End Function
+
+    ' Runs the action while a timer closes the error box that it shows, and returns the box's title.
+    Private Shared Function ErrorBoxTitle(ByVal action As Action) As String
+        Dim title As String = Nothing
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each shown As Form In Application.OpenForms
+                                            If Not TypeOf shown Is Form1 Then title = shown.Text : shown.Close() : Exit For
+                                        Next
+                                    End Sub
+            closer.Start()
+            action()
+        End Using
+        Return title
     End Function
 
     Private Shared Sub Invoke(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
@@ -82,21 +97,23 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub ShortFileShowsErrorBoxThenOpensWithLinesReadAndSaves()
-        Dim title As String = Nothing
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each shown As Form In Application.OpenForms
-                                        If Not TypeOf shown Is Form1 Then title = shown.Text : shown.Close() : Exit For
-                                    Next
-                                End Sub
-        closer.Start()
-        Using form As Form1 = Start("127.0.0.1" & vbLf & "m1")
-            closer.Dispose()
-            Assert.Equal("初期設定ファイルの読み込みエラー", title)
-            Assert.Equal("m1", Box(form, "TextBox2").Text)
+    Public Sub UnresolvableAddressShowsErrorBoxInsteadOfEnding()
+        Using form As Form1 = Start(Settings)
+            Box(form, "TextBox1").Text = "no-such-host.invalid"
+            Assert.Equal("送信エラー", ErrorBoxTitle(Sub() form.Send()))
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("127.0.0.1" & vbLf & "m1", "127.0.0.1")>
+    <InlineData(Nothing, "")>
+    Public Sub ShortOrMissingFileShowsErrorBoxThenOpensWithLinesReadAndSaves(ByVal text As String, ByVal address As String)
+        Dim form As Form1 = Nothing
+        Assert.Equal("初期設定ファイルの読み込みエラー", ErrorBoxTitle(Sub() form = Start(text)))
+        Using form
+            Assert.Equal(address, Box(form, "TextBox1").Text)
             Invoke(form, "Write_Conf")
-            Assert.StartsWith("127.0.0.1" & vbLf & "m1" & vbLf, File.ReadAllText("conf\送信テスト設定ファイル.txt"))
+            Assert.StartsWith(address & vbLf, File.ReadAllText("conf\送信テスト設定ファイル.txt"))
         End Using
     End Sub
 
