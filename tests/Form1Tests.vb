@@ -5,16 +5,19 @@ Imports System.Reflection
 Imports System.Text
 Imports SyslogSend
 
-' Each test starts Form1 in a temporary current directory that holds its own settings file, and
-' listens itself on UDP 127.0.0.1:514 for what is sent.
+' Each test starts Form1 in a temporary current directory that holds its own settings file (or no
+' conf folder, for a first start), and listens itself on UDP 127.0.0.1:514 for what is sent.
 Public Class Form1Tests
 
     Private Shared ReadOnly Settings As String = String.Join(vbLf, New String() {"127.0.0.1", "m1", "m2", "m3", "m4", "m5", "m6", "m7", "m8", ""})
 
     Private Shared Function Start(ByVal text As String) As Form1
         Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(Path.Combine(dir, "conf"))
-        If text Is Nothing Then Directory.Delete(Path.Combine(dir, "conf")) Else File.WriteAllText(Path.Combine(dir, "conf", "送信テスト設定ファイル.txt"), text)
+        Directory.CreateDirectory(dir)
+        If text IsNot Nothing Then
+            Directory.CreateDirectory(Path.Combine(dir, "conf"))
+            File.WriteAllText(Path.Combine(dir, "conf", "送信テスト設定ファイル.txt"), text)
+        End If
         Directory.SetCurrentDirectory(dir)
         Dim form As New Form1
         form.Show()
