@@ -38,7 +38,7 @@ Public Class Form1
 
         ' Slot n pairs RadioButton(n+1) with TextBox(n+2). TextBox1 holds the address, so the
         ' message boxes start at TextBox2.
-        Dim Text_Box(7) As TextBox, Radioo_Button(7) As RadioButton, count As Integer
+        Dim Text_Box(7) As TextBox, Radio_Button(7) As RadioButton, count As Integer
 
         Text_Box(0) = TextBox2
         Text_Box(1) = TextBox3
@@ -49,20 +49,20 @@ Public Class Form1
         Text_Box(6) = TextBox8
         Text_Box(7) = TextBox9
 
-        Radioo_Button(0) = RadioButton1
-        Radioo_Button(1) = RadioButton2
-        Radioo_Button(2) = RadioButton3
-        Radioo_Button(3) = RadioButton4
-        Radioo_Button(4) = RadioButton5
-        Radioo_Button(5) = RadioButton6
-        Radioo_Button(6) = RadioButton7
-        Radioo_Button(7) = RadioButton8
+        Radio_Button(0) = RadioButton1
+        Radio_Button(1) = RadioButton2
+        Radio_Button(2) = RadioButton3
+        Radio_Button(3) = RadioButton4
+        Radio_Button(4) = RadioButton5
+        Radio_Button(5) = RadioButton6
+        Radio_Button(6) = RadioButton7
+        Radio_Button(7) = RadioButton8
 
         'チェックされているボタンを確認
         For count = 0 To 7
             ' Form1_Load checks RadioButton1, so after startup one button is always checked and
             ' the loop exits before count passes 7.
-            If Radioo_Button(count).Checked = Check_ON Then
+            If Radio_Button(count).Checked = Check_ON Then
                 Exit For
             End If
         Next count
