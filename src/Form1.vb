@@ -33,9 +33,6 @@ Public Class Form1
     ''' are what gets sent.
     ''' </summary>
     Public Sub Send()
-        Dim Check_ON As Boolean
-        Check_ON = True
-
         ' Slot n pairs RadioButton(n+1) with TextBox(n+2). TextBox1 holds the address, so the
         ' message boxes start at TextBox2.
         Dim Text_Box(7) As TextBox, Radio_Button(7) As RadioButton, count As Integer
@@ -62,7 +59,7 @@ Public Class Form1
         For count = 0 To 7
             ' Form1_Load checks RadioButton1, so after startup one button is always checked and
             ' the loop exits before count passes 7.
-            If Radio_Button(count).Checked = Check_ON Then
+            If Radio_Button(count).Checked Then
                 Exit For
             End If
         Next count
@@ -205,15 +202,11 @@ Public Class Form1
 
     '共通イベントハンドラ
     Private Sub Eve_Control(ByVal e As System.Windows.Forms.KeyEventArgs)
-        '送信キー作成
-        Dim Send_KEY As Boolean
-        Send_KEY = True
-
         ' Enter sends from any focused control. Ctrl+Q ends without calling Write_Conf, so edits
         ' are not saved.
         If e.KeyCode = Keys.Enter Then
             Call Send()
-        ElseIf e.Control = Send_KEY AndAlso e.KeyCode = Keys.Q Then
+        ElseIf e.Control AndAlso e.KeyCode = Keys.Q Then
             End
         End If
     End Sub
