@@ -15,7 +15,6 @@ Public Class Config
             Dim count As Int16
             Dim inStr As String
             Dim stArray As Array
-            Dim stcut As String
 
 
             count = 0
@@ -25,8 +24,7 @@ Public Class Config
             ' Fills entries 0 to 8 only, so entry 9 stays Nothing. A file with fewer than nine
             ' lines throws here and shows the error box.
             Do While count < 9
-                stcut = stArray(count)
-                ConfArray(count) = stcut.ToString
+                ConfArray(count) = stArray(count)
                 count += 1
             Loop
 
