@@ -173,17 +173,17 @@ Public Class Form1
     ''' </summary>
     Private Sub Write_Conf()
         Dim output As Stream, str As StreamWriter, i As Integer
-        Dim TextBox(8) As String
+        Dim Box_Text(8) As String
 
-        TextBox(0) = TextBox1.Text
-        TextBox(1) = TextBox2.Text
-        TextBox(2) = TextBox3.Text
-        TextBox(3) = TextBox4.Text
-        TextBox(4) = TextBox5.Text
-        TextBox(5) = TextBox6.Text
-        TextBox(6) = TextBox7.Text
-        TextBox(7) = TextBox8.Text
-        TextBox(8) = TextBox9.Text
+        Box_Text(0) = TextBox1.Text
+        Box_Text(1) = TextBox2.Text
+        Box_Text(2) = TextBox3.Text
+        Box_Text(3) = TextBox4.Text
+        Box_Text(4) = TextBox5.Text
+        Box_Text(5) = TextBox6.Text
+        Box_Text(6) = TextBox7.Text
+        Box_Text(7) = TextBox8.Text
+        Box_Text(8) = TextBox9.Text
 
         ' The path is relative to the current directory; the conf folder is made there on first
         ' start. FileMode.Create overwrites any previous file.
@@ -192,7 +192,7 @@ Public Class Form1
         str = New StreamWriter(output)
 
         For i = 0 To 8
-            str.Write(TextBox(i) & ControlChars.Lf)
+            str.Write(Box_Text(i) & ControlChars.Lf)
         Next i
 
         ' Closing the writer flushes its buffered text before the stream is closed.
